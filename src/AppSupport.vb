@@ -1,0 +1,200 @@
+Option Strict On
+Option Explicit On
+
+Imports System.IO
+
+Public Module AppSupport
+    ' return the version number to the user
+    Public Function AppVer() As String
+        Dim sVer As String
+        Dim ArrayVer() As String
+        ArrayVer = Split(My.Application.Info.Version.ToString, ".")
+        If ArrayVer.Length > 2 Then
+            sVer = ArrayVer(0) & "." & ArrayVer(1) & "    (beta, not released)"
+        Else
+            sVer = "0.0.0.0"
+        End If
+        Return sVer
+    End Function
+    '- - - - - - - - - - - - - - - - -
+    Public Function AppVerAll() As String
+        Dim sVer As String
+        Dim sTmp As String = ""
+        sTmp = My.Application.Info.Version.ToString
+        Dim ArrayVer() As String
+        ArrayVer = Split(sTmp, ".")
+        If ArrayVer.Length > 2 Then
+            sVer = ArrayVer(0) & "." & ArrayVer(1) & "." & ArrayVer(2) & "." & ArrayVer(3)
+        Else
+            sVer = "0.0.0.0"
+        End If
+        ' get the file info.
+        Try
+            sTmp = My.Application.Info.DirectoryPath & "\" & My.Application.Info.ProductName & ".exe"
+            Dim FileAttri As System.IO.FileInfo = New System.IO.FileInfo(sTmp)
+            sVer = sVer & "  (file date : " & FileAttri.LastWriteTime.ToShortDateString & ")"
+        Catch ex As Exception
+            sVer = sVer & "!! can't get file information !!"
+        End Try
+        sVer = My.Application.Info.ProductName & "     ver:" & sVer
+        Return sVer
+    End Function
+    '- - - - - - - - - - - -
+    Public Function AppPath() As String
+
+        Dim strTmpPath As String = ""
+        Dim sPath As String
+
+        Try
+            ' Get the current app path
+            strTmpPath = My.Application.Info.DirectoryPath & "\"
+            sPath = strTmpPath
+        Catch ex As Exception
+            sPath = "C:\"
+        End Try
+        Return sPath
+
+    End Function
+    '- - - - - - - - - - - - - - - - -
+    Public Function AppPathFull() As String
+
+        Dim strTmpPath As String = ""
+
+        Try
+            ' Get the current app path
+            strTmpPath = AppPath() & My.Application.Info.ProductName & ".exe"
+        Catch ex As Exception
+            strTmpPath = "C:\"
+        End Try
+        Return strTmpPath
+
+    End Function
+    '- - - - - - - - - -
+    ' determine if we have a number or not
+    Public Function IsNum(strValue As String) As Boolean
+        Dim fltValue As Single
+        Try
+            If strValue = "" Then
+                Return True
+            End If
+            If strValue.Contains(",") Then
+                Return False
+            End If
+            fltValue = CSng(Val(strValue))
+            If IsNumeric(strValue) Then
+                Return True
+            End If
+        Catch ex As Exception
+            Return False
+        End Try
+        Return False
+
+    End Function
+
+    ' (- - - - - - - - - - - - - - -
+    ' determine if we have an integer
+    Public Function IsInt(strValue As String) As Boolean
+        Dim lngValue As Integer
+        Try
+            If strValue = "" Then
+                Return True
+            End If
+            If strValue.Contains(",") Then
+                Return False
+            End If
+            If strValue.Contains(".") Then
+                Return False
+            End If
+            lngValue = CInt(Val(strValue))
+
+            If IsNumeric(strValue) Then
+                Return True
+            End If
+        Catch ex As Exception
+            Return False
+        End Try
+        Return False
+    End Function
+
+    ' (- - - - - - - - - - - - - - -
+    ' determine if we have an integer and its POSITIVE
+    Public Function IsIntPos(strValue As String) As Boolean
+        Dim lngValue As Integer
+        ' initialize to false and return result in the case of error
+        IsIntPos = False
+        Try
+            If strValue = "" Then
+                Return True
+            End If
+            If strValue.Contains(",") Then
+                Return False
+            End If
+            If strValue.Contains(".") Then
+                Return False
+            End If
+            lngValue = CInt(Val(strValue))
+
+            If IsNumeric(strValue) AndAlso lngValue > 0 Then
+                Return True
+            End If
+        Catch ex As Exception
+            Return False
+        End Try
+        Return False
+    End Function
+
+    '--------------
+    ' get the current date and time. 
+    Public Function DateTimeStamp() As String
+        DateTimeStamp = ""
+        DateTimeStamp = Now.ToShortDateString & "   " & Now.Hour.ToString("00") & ":" & Now.Minute.ToString("00") & ":" & Now.Second.ToString("00")
+    End Function
+
+    ''' <summary>
+    ''' Builds year, month and day, then an underscore, then hour, minute and second. Every part
+    ''' after the year is padded to two digits, so names sort in time order as text and do not
+    ''' depend on the culture's date format.
+    ''' </summary>
+    Public Function DateTime4File() As String
+        DateTime4File = ""
+        Dim set1 As Integer = 0
+        Dim strTmp1 As String = ""
+
+        Dim set2 As Integer = 0
+        Dim strTmp2 As String = ""
+
+        Dim set3 As Integer = 0
+        Dim strTmp3 As String = ""
+        Dim strTime As String = ""
+        Dim dteCurr As Date
+        dteCurr = Now
+
+        set1 = Now.Day
+        set2 = Now.Month
+        set3 = Now.Year
+        strTmp1 = Trim(set1.ToString)
+        strTmp2 = Trim(set2.ToString)
+        If Len(strTmp1) = 1 Then
+            strTmp1 = "0" & Trim(strTmp1)
+        End If
+        If Len(strTmp2) = 1 Then
+            strTmp2 = "0" & Trim(strTmp2)
+        End If
+        strTmp3 = Trim(set3.ToString) & strTmp2 & strTmp1
+        strTime = Now.Hour.ToString()
+        If Not strTime.Trim.Length >= 2 Then
+            strTime = "0" & strTime
+        End If
+        Dim strMin As String = Now.Minute.ToString()
+        If Not strMin.Trim.Length >= 2 Then
+            strMin = "0" & strMin
+        End If
+
+        Dim strSecs As String = Now.Second.ToString()
+        If Not strSecs.Trim.Length >= 2 Then
+            strSecs = "0" & strSecs
+        End If
+        DateTime4File = strTmp3 & "_" & strTime & strMin & strSecs
+    End Function
+
+End Module

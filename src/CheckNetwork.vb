@@ -1,0 +1,41 @@
+Option Strict On
+Option Explicit On
+
+Imports System.Net.NetworkInformation
+    Imports System.Threading
+
+'Purpose: make sure we have a network connection to the server
+Public Class CheckNetwork
+    Public strIPaddress As String
+    '------------------------------
+    Public Sub New(strIPaddPass As String)
+        MyBase.New()
+        strIPaddress = strIPaddPass
+    End Sub
+    '---------------------
+    Public Function PingIP(ByRef strMessage As String) As Boolean
+        Dim myPingResult As Boolean = False
+        Dim strServerName As String = ""
+        Try
+            If My.Computer.Network.IsAvailable Then
+                Dim ping As New Ping()
+                If Not strIPaddress = "" Then
+                    strServerName = CStr(myPingResult)
+                    Dim reply As System.Net.NetworkInformation.PingReply = ping.Send(strIPaddress, 1500)
+                    ' Status 0 is IPStatus.Success.
+                    If reply.Status = 0 Then
+                        myPingResult = True
+                    Else
+                        myPingResult = False
+                    End If
+                End If
+                Thread.Sleep(50)
+            Else
+                strMessage = "Network not available."
+            End If
+        Catch ex As Exception
+            strMessage = strServerName & vbCrLf & "Network Error." & vbCrLf & ex.Message
+        End Try
+        Return myPingResult
+    End Function
+End Class
