@@ -81,7 +81,7 @@ Public Class INIsettings
             objStreamReader = My.Computer.FileSystem.OpenTextFileReader("settings.ini")
             Dim stLine As String = objStreamReader.ReadLine()
             objStreamReader = Nothing
-            Dim strFile As String = "settings.ini       "
+            Dim strFile As String = "settings.ini"
             Dim objFileStream As New System.IO.FileStream(strFile, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
             Dim objnewFileReader As New System.IO.StreamReader(objFileStream)
             Dim objnewDataItem As clsMTCdataitem
