@@ -64,6 +64,7 @@ Module AgentStub
             items.Add({line.Substring(0, eq).Trim(), line.Substring(eq + 1).Trim()})
         Next
         Dim timestamp As String = DateTime.UtcNow.ToString("yyyy-MM-ddTHH:mm:ss.ffffffZ")
+        Dim seq As Long = Sequence
         Sequence += items.Count
         w.WriteStartElement("MTConnectStreams", "urn:mtconnect.org:MTConnectStreams:1.3")
         WriteHeader(w)
@@ -71,7 +72,6 @@ Module AgentStub
         w.WriteStartElement("DeviceStream")
         w.WriteAttributeString("name", device)
         w.WriteAttributeString("uuid", device)
-        Dim seq As Long = Sequence - items.Count
         For Each item As String() In items
             Dim nameAndSubType() As String = Split(item(0), ".", 2)
             w.WriteStartElement(nameAndSubType(0))
