@@ -169,9 +169,9 @@ Public Module AppSupport
         Dim dteCurr As Date
         dteCurr = Now
 
-        set1 = Now.Day
-        set2 = Now.Month
-        set3 = Now.Year
+        set1 = dteCurr.Day
+        set2 = dteCurr.Month
+        set3 = dteCurr.Year
         strTmp1 = Trim(set1.ToString)
         strTmp2 = Trim(set2.ToString)
         If Len(strTmp1) = 1 Then
@@ -181,16 +181,16 @@ Public Module AppSupport
             strTmp2 = "0" & Trim(strTmp2)
         End If
         strTmp3 = Trim(set3.ToString) & strTmp2 & strTmp1
-        strTime = Now.Hour.ToString()
+        strTime = dteCurr.Hour.ToString()
         If Not strTime.Trim.Length >= 2 Then
             strTime = "0" & strTime
         End If
-        Dim strMin As String = Now.Minute.ToString()
+        Dim strMin As String = dteCurr.Minute.ToString()
         If Not strMin.Trim.Length >= 2 Then
             strMin = "0" & strMin
         End If
 
-        Dim strSecs As String = Now.Second.ToString()
+        Dim strSecs As String = dteCurr.Second.ToString()
         If Not strSecs.Trim.Length >= 2 Then
             strSecs = "0" & strSecs
         End If

@@ -18,17 +18,18 @@ Public Class CheckNetwork
         Dim strServerName As String = ""
         Try
             If My.Computer.Network.IsAvailable Then
-                Dim ping As New Ping()
-                If Not strIPaddress = "" Then
-                    strServerName = CStr(myPingResult)
-                    Dim reply As System.Net.NetworkInformation.PingReply = ping.Send(strIPaddress, 1500)
-                    ' Status 0 is IPStatus.Success.
-                    If reply.Status = 0 Then
-                        myPingResult = True
-                    Else
-                        myPingResult = False
+                Using ping As New Ping()
+                    If Not strIPaddress = "" Then
+                        strServerName = strIPaddress
+                        Dim reply As System.Net.NetworkInformation.PingReply = ping.Send(strIPaddress, 1500)
+                        ' Status 0 is IPStatus.Success.
+                        If reply.Status = 0 Then
+                            myPingResult = True
+                        Else
+                            myPingResult = False
+                        End If
                     End If
-                End If
+                End Using
                 Thread.Sleep(50)
             Else
                 strMessage = "Network not available."

@@ -74,16 +74,18 @@ Public Class INIsettings
         Dim blnFlag As Boolean = False
         Dim strTag As String = ""
         Dim intPos As Integer = 0
+        Dim objnewFileReader As System.IO.StreamReader = Nothing
         Try
             Dim objStreamReader As System.IO.StreamReader
             ' The relative name resolves against the process working directory, not the executable
             ' folder.
             objStreamReader = My.Computer.FileSystem.OpenTextFileReader("settings.ini")
             Dim stLine As String = objStreamReader.ReadLine()
+            objStreamReader.Close()
             objStreamReader = Nothing
             Dim strFile As String = "settings.ini"
             Dim objFileStream As New System.IO.FileStream(strFile, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
-            Dim objnewFileReader As New System.IO.StreamReader(objFileStream)
+            objnewFileReader = New System.IO.StreamReader(objFileStream)
             Dim objnewDataItem As clsMTCdataitem
             Do While objnewFileReader.Peek > -1
                 stLine = objnewFileReader.ReadLine
@@ -268,6 +270,11 @@ Public Class INIsettings
         Catch ex As Exception
             strMess = strMess & "  [INIsettings FileRead]  error : " & ex.Message
             blnFlag = False
+        Finally
+            ' Closing the reader also closes its file stream, when a line stopped the read.
+            If Not IsNothing(objnewFileReader) Then
+                objnewFileReader.Close()
+            End If
         End Try
         Return blnFlag
     End Function

@@ -48,9 +48,11 @@ Public Class clsMTCdatacollect
                 request.Timeout = CInt(Form1.Timer1.Interval / 2)
             End If
 
-            Dim response As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
-            Dim s As Stream = response.GetResponseStream()
-            xdoc.Load(s)
+            Using response As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
+                Using s As Stream = response.GetResponseStream()
+                    xdoc.Load(s)
+                End Using
+            End Using
             xrdrTest = New XmlNodeReader(xdoc)
 
             Dim x As New StringBuilder
@@ -63,10 +65,11 @@ Public Class clsMTCdatacollect
                 Select Case xrdrTest.NodeType
                     Case XmlNodeType.Element
                         strCurrTag = xrdrTest.Name
+                        strCurrSubtype = ""
                         ' See if there are attributes
                         If xrdrTest.HasAttributes Then
                             ' GetAttribute returns Nothing when the element has no subType. In
-                            ' that case strCurrSubtype keeps the value from an earlier element.
+                            ' that case strCurrSubtype stays empty.
                             strSubType = xrdrTest.GetAttribute("subType")
                             If Not IsNothing(strSubType) Then
                                 strCurrSubtype = strSubType

@@ -110,9 +110,14 @@ Public Class LogicTests
             Assert.Contains("404", msg)
             agent.Status = 200
             agent.Body = "not xml"
-            msg = ""
-            Assert.False(Fetch(agent, "127.0.0.1", msg))
-            Assert.StartsWith("[MTCdataFetch] error : ", msg)
+            For i As Integer = 1 To 3
+                msg = ""
+                Assert.False(Fetch(agent, "127.0.0.1", msg))
+                Assert.StartsWith("[MTCdataFetch] error : ", msg)
+            Next
+            ' Each answer is closed after the read, so an unread one holds no connection.
+            agent.Body = "<MTConnectStreams/>"
+            Assert.True(Fetch(agent, "127.0.0.1", msg), msg)
             msg = ""
             Assert.False(Fetch(agent, "", msg))
             Assert.Equal("[MTCdatafetch] failed to ping IP : ", msg)
