@@ -92,8 +92,8 @@ Public Class clsMTCdatacollect
                                     itm.strValue = strCurrValue
                                 ElseIf itm.strSubType.ToLower.Trim = strCurrSubtype.ToLower.Trim Then
                                     itm.strValue = strCurrValue
-                                    ' Clearing the subtype after a match keeps it from applying to
-                                    ' a later element that has no subType attribute.
+                                    ' Each element start resets the subtype too. Clearing it here
+                                    ' leaves a later item with the same name and subType unmatched.
                                     strCurrSubtype = ""
                                 End If
                             End If
