@@ -94,7 +94,7 @@ Public Module AppSupport
     ' (- - - - - - - - - - - - - - -
     ' determine if we have an integer
     Public Function IsInt(strValue As String) As Boolean
-        Dim lngValue As Integer
+        Dim intValue As Integer
         Try
             If strValue = "" Then
                 Return True
@@ -105,7 +105,7 @@ Public Module AppSupport
             If strValue.Contains(".") Then
                 Return False
             End If
-            lngValue = CInt(Val(strValue))
+            intValue = CInt(Val(strValue))
 
             If IsNumeric(strValue) Then
                 Return True
@@ -119,7 +119,7 @@ Public Module AppSupport
     ' (- - - - - - - - - - - - - - -
     ' determine if we have an integer and its POSITIVE
     Public Function IsIntPos(strValue As String) As Boolean
-        Dim lngValue As Integer
+        Dim intValue As Integer
         ' initialize to false and return result in the case of error
         IsIntPos = False
         Try
@@ -132,9 +132,9 @@ Public Module AppSupport
             If strValue.Contains(".") Then
                 Return False
             End If
-            lngValue = CInt(Val(strValue))
+            intValue = CInt(Val(strValue))
 
-            If IsNumeric(strValue) AndAlso lngValue > 0 Then
+            If IsNumeric(strValue) AndAlso intValue > 0 Then
                 Return True
             End If
         Catch ex As Exception
@@ -157,33 +157,33 @@ Public Module AppSupport
     ''' </summary>
     Public Function DateTime4File() As String
         DateTime4File = ""
-        Dim set1 As Integer = 0
-        Dim strTmp1 As String = ""
+        Dim intDay As Integer = 0
+        Dim strDay As String = ""
 
-        Dim set2 As Integer = 0
-        Dim strTmp2 As String = ""
+        Dim intMonth As Integer = 0
+        Dim strMonth As String = ""
 
-        Dim set3 As Integer = 0
-        Dim strTmp3 As String = ""
-        Dim strTime As String = ""
+        Dim intYear As Integer = 0
+        Dim strDate As String = ""
+        Dim strHour As String = ""
         Dim dteCurr As Date
         dteCurr = Now
 
-        set1 = dteCurr.Day
-        set2 = dteCurr.Month
-        set3 = dteCurr.Year
-        strTmp1 = Trim(set1.ToString)
-        strTmp2 = Trim(set2.ToString)
-        If Len(strTmp1) = 1 Then
-            strTmp1 = "0" & Trim(strTmp1)
+        intDay = dteCurr.Day
+        intMonth = dteCurr.Month
+        intYear = dteCurr.Year
+        strDay = Trim(intDay.ToString)
+        strMonth = Trim(intMonth.ToString)
+        If Len(strDay) = 1 Then
+            strDay = "0" & Trim(strDay)
         End If
-        If Len(strTmp2) = 1 Then
-            strTmp2 = "0" & Trim(strTmp2)
+        If Len(strMonth) = 1 Then
+            strMonth = "0" & Trim(strMonth)
         End If
-        strTmp3 = Trim(set3.ToString) & strTmp2 & strTmp1
-        strTime = dteCurr.Hour.ToString()
-        If Not strTime.Trim.Length >= 2 Then
-            strTime = "0" & strTime
+        strDate = Trim(intYear.ToString) & strMonth & strDay
+        strHour = dteCurr.Hour.ToString()
+        If Not strHour.Trim.Length >= 2 Then
+            strHour = "0" & strHour
         End If
         Dim strMin As String = dteCurr.Minute.ToString()
         If Not strMin.Trim.Length >= 2 Then
@@ -194,7 +194,7 @@ Public Module AppSupport
         If Not strSecs.Trim.Length >= 2 Then
             strSecs = "0" & strSecs
         End If
-        DateTime4File = strTmp3 & "_" & strTime & strMin & strSecs
+        DateTime4File = strDate & "_" & strHour & strMin & strSecs
     End Function
 
 End Module

@@ -22,8 +22,7 @@ Public Class CheckNetwork
                     If Not strIPaddress = "" Then
                         strServerName = strIPaddress
                         Dim reply As System.Net.NetworkInformation.PingReply = ping.Send(strIPaddress, 1500)
-                        ' Status 0 is IPStatus.Success.
-                        If reply.Status = 0 Then
+                        If reply.Status = IPStatus.Success Then
                             myPingResult = True
                         Else
                             myPingResult = False
