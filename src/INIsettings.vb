@@ -97,7 +97,6 @@ Public Class INIsettings
                 ' is ignored. Every check runs on each line, and for a repeated key the last
                 ' occurrence wins.
                 If InStr(stLine.ToLower, strTag.ToLower) <> 0 Then
-                    intPos = InStr(stLine, "=")
                     ' IndexOf is zero-based, so +1 points just past the first "=". For
                     ' "port=5000", IndexOf is 4 and Substring(5) gives "5000". Later "=" signs
                     ' stay in the value, which keeps URLs with query strings intact.
@@ -109,21 +108,18 @@ Public Class INIsettings
                 End If
                 strTag = "ipaddress="
                 If InStr(stLine.ToLower, strTag.ToLower) <> 0 Then
-                    intPos = InStr(stLine, "=")
                     intPos = stLine.IndexOf("=") + 1
                     strTag = stLine.Substring(intPos)
                     strIPaddress = strTag.Trim
                 End If
                 strTag = "interval="
                 If InStr(stLine.ToLower, strTag.ToLower) <> 0 Then
-                    intPos = InStr(stLine, "=")
                     intPos = stLine.IndexOf("=") + 1
                     strTag = stLine.Substring(intPos)
                     intInterval = CInt(strTag.Trim)
                 End If
                 strTag = "mtcurl="
                 If InStr(stLine.ToLower, strTag.ToLower) <> 0 Then
-                    intPos = InStr(stLine, "=")
                     intPos = stLine.IndexOf("=") + 1
                     strTag = stLine.Substring(intPos)
                     strMTCurl = strTag.Trim
