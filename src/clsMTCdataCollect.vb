@@ -4,7 +4,6 @@ Option Explicit On
 Imports System.Net
 Imports System.Xml
 Imports System.IO
-Imports System.Text
 Public Class clsMTCdatacollect
     Private mvarstrURL As String = "http://127.0.0.1:5000"
     Private mvarstrIP As String
@@ -55,8 +54,6 @@ Public Class clsMTCdatacollect
             End Using
             xrdrTest = New XmlNodeReader(xdoc)
 
-            Dim x As New StringBuilder
-
             Dim strSubType As String = ""
 
             ' Get one node at a time as we read the file. So much easier.
@@ -76,8 +73,6 @@ Public Class clsMTCdatacollect
                             End If
                         End If
                     Case XmlNodeType.Attribute
-                        Dim strAttb = xrdrTest.Name
-                        Dim strValueX = xrdrTest.Value
                     Case XmlNodeType.Text
                         ' A text node belongs to the last element started. Its value goes to every
                         ' item with that tag name, not just the first.
