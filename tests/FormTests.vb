@@ -16,7 +16,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Sub J1_start_reads_settings_ini_into_the_window()
+    Sub Start_reads_settings_ini_into_the_window()
         Dim items As String = ""
         For i As Integer = 1 To 11
             items &= "dataitem=Item" & i & If(i = 2, ".ACTUAL", "") & vbLf
@@ -49,7 +49,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Sub J3_address_and_port_persist_and_a_good_INI_overrides_them()
+    Sub Address_and_port_persist_and_a_good_INI_overrides_them()
         Dim f As Form1 = ShowForm(Nothing)
         Assert.Contains("INI file read error/fail", f.rtbInfo.Text)
         f.txtMTCagentaddress.Text = "http://127.0.0.9"
@@ -67,7 +67,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Sub J4_URL_follows_address_port_and_device()
+    Sub URL_follows_address_port_and_device()
         Dim f As Form1 = ShowForm(Nothing)
         f.txtMTCagentaddress.Text = "http://agent"
         f.nudMTCagentport.Value = 5100
@@ -78,7 +78,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Sub J5_start_locks_inputs_and_stop_unlocks_them()
+    Sub Start_locks_inputs_and_stop_unlocks_them()
         Dim f As Form1 = ShowForm(Nothing)
         Dim inputs() As Control = {f.txtMTCURL, f.txtMTCdevicename, f.nudMTCagentport, f.txtMTCagentaddress, f.btnInfo}
         f.btnStart.PerformClick()
@@ -92,7 +92,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Sub J7_interval_sets_the_timer_while_stopped_and_polling()
+    Sub Interval_sets_the_timer_while_stopped_and_polling()
         Dim f As Form1 = ShowForm(Nothing)
         f.nudRefreshInterval.Value = 9
         Assert.Equal(9000, f.Timer1.Interval)
@@ -104,7 +104,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Sub J8_info_button_appends_and_the_log_clears()
+    Sub Info_button_appends_and_the_log_clears()
         Dim f As Form1 = ShowForm(Nothing)
         Dim before As Integer = f.rtbInfo.TextLength
         f.btnInfo.PerformClick()
@@ -118,7 +118,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Sub J10_help_about_shows_name_and_version_and_OK_closes_it()
+    Sub Help_about_shows_name_and_version_and_OK_closes_it()
         Dim f As Form1 = ShowForm(Nothing)
         Dim about As AboutBox1 = Global.MTCsimpledash.My.MyProject.Forms.AboutBox1
         Dim shown As String = Nothing
@@ -138,7 +138,7 @@ Public Class FormTests
     End Sub
 End Class
 
-' J6: polling an agent on a loopback port through the running form.
+' Polling an agent on a loopback port through the running form.
 Public Class PollTests
     Implements IDisposable
 
@@ -154,7 +154,7 @@ Public Class PollTests
     End Function
 
     <Fact>
-    Sub J6_tick_puts_agent_values_in_the_value_labels()
+    Sub Tick_puts_agent_values_in_the_value_labels()
         Using agent As New Agent()
             agent.Body = "<MTConnectStreams><Streams><DeviceStream name='ACME'><Execution>ACTIVE</Execution>" &
                 "<PathFeedrate subType='ACTUAL'>12.5</PathFeedrate></DeviceStream></Streams></MTConnectStreams>"
@@ -170,7 +170,7 @@ Public Class PollTests
     End Sub
 
     <Fact>
-    Sub J6_failed_tick_logs_blanks_the_values_and_polls_on()
+    Sub Failed_tick_logs_blanks_the_values_and_polls_on()
         Dim f As Form1 = StartPolling(FreePort())
         PumpUntil(Function() f.rtbErrors.Text.Contains("!!!! MTC data collect failed"))
         Assert.Contains("[MTCdataFetch] error : ", f.rtbErrors.Text)

@@ -4,7 +4,7 @@ Imports System.Text.RegularExpressions
 Public Class LogicTests
 
     <Fact>
-    Sub J11_INI_defaults_then_key_rules()
+    Sub INI_defaults_then_key_rules()
         Dim msg As String = ""
         Dim ini As New INIsettings(msg)
         Assert.Equal("[new INI] ready.", msg)
@@ -40,7 +40,7 @@ Public Class LogicTests
     End Sub
 
     <Fact>
-    Sub J12_AppSupport_texts_and_number_checks()
+    Sub AppSupport_texts_and_number_checks()
         Assert.Matches("^\d+\.\d+    \(beta, not released\)$", AppVer())
         Assert.Matches(" +ver:\d+\.\d+\.\d+\.\d+", AppVerAll())
         Assert.EndsWith("\", AppPath())
@@ -62,7 +62,7 @@ Public Class LogicTests
     End Sub
 
     <Fact>
-    Sub J13_AddXMLattribute_adds_to_colAttributes()
+    Sub AddXMLattribute_adds_to_colAttributes()
         Dim msg As String = ""
         Dim itm As New clsMTCdataitem("PathFeedrate")
         Dim attr As New clsXMLattribute With {.strAttbName = "subType", .strAttbValue = "ACTUAL"}
